@@ -49,14 +49,27 @@ Partial Public Class frmMain
 
             Seconds = Time
 
-            txtName.Text = Days & " Days " & Hours & " Hours " & Minutes & " Minutes " & Seconds & " Seconds"
+            txtTime.Text = Days & " Days " & Hours & " Hours " & Minutes & " Minutes " & Seconds & " Seconds"
         Catch ex As Exception
 
         End Try
     End Sub
     Public Sub Populate()
         Try
+            Dim MyComm As New OleDbDataAdapter("SELECT * FROM tblDatabase", MyConnection)
+            Dim MyData As New DataSet
+            MyComm.Fill(MyData, "tblDatabase")
 
+            ' The list holds the rows in table order; columns 1 and 2 are assigned and due.
+            Dim MyRow As DataRow = MyData.Tables("tblDatabase").Rows(lstName.SelectedIndex)
+            dtpAssign.Value = MyRow.Item(1)
+            dtpDue.Value = MyRow.Item(2)
+
+            MyConnection.Close()
+
+            Calculate()
+            ' The share of the span from assigned to due that has passed, held within 0 to 100.
+            prgProgress.Value = Math.Max(0, Math.Min(100, (Now - dtpAssign.Value).TotalSeconds / (dtpDue.Value - dtpAssign.Value).TotalSeconds * 100))
         Catch ex As Exception
             Dim Msg As String = ex.Message ' this will allow us to see what messages we receive
         End Try
@@ -129,6 +142,10 @@ Partial Public Class frmMain
         SaveDB("tblDatabase", txtName.Text, dtpAssign.Value.ToString, dtpDue.Value.ToString) ' We use .SaveDB here instead of duplicating the code.
         PopulateLBox(lstName, "tblDatabase")
     End Sub ' click to save
+
+    Private Sub lstName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstName.SelectedIndexChanged
+        Populate()
+    End Sub
 
     Private Sub TabControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.Click
         ' Index 1 is the New Assignment tab, so both pickers reset to now whenever that tab is

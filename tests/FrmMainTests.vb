@@ -117,6 +117,25 @@ Public Class FrmMainTests
         Assert.InRange(Form.dtpDue.Value, Now.AddSeconds(-5), Now)
     End Sub
 
+    <Fact>
+    Public Sub SelectingAnAssignmentShowsTheTimeLeftAndTheShareOfTimePassed()
+        Dim Start As Date = Now
+        Start = Start.AddTicks(-(Start.Ticks Mod TimeSpan.TicksPerSecond))
+        Open({"Late", Start.AddDays(-1), Start.AddSeconds(-10)},
+             {"Essay", Start.AddDays(-3), Start.AddSeconds(93784)},
+             {"Later", Start.AddDays(1), Start.AddDays(2)})
+        Form.txtName.Text = "being typed"
+        Form.lstName.SelectedIndex = 1
+        Assert.Contains(Form.txtTime.Text, {"1 Days 2 Hours 3 Minutes 4 Seconds", "1 Days 2 Hours 3 Minutes 3 Seconds"})
+        Assert.Equal("being typed", Form.txtName.Text)
+        Assert.Equal(73, Form.prgProgress.Value)  ' 3 days of 3 days and 93784 seconds
+        Form.lstName.SelectedIndex = 0
+        Assert.Contains(Form.txtTime.Text, {"0 Days 0 Hours 0 Minutes -10 Seconds", "0 Days 0 Hours 0 Minutes -11 Seconds"})
+        Assert.Equal(100, Form.prgProgress.Value)
+        Form.lstName.SelectedIndex = 2
+        Assert.Equal(0, Form.prgProgress.Value)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
         Directory.Delete(Folder, True)
