@@ -8,6 +8,7 @@ Public Class FrmMainTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly Database As String = Path.Combine(Folder, "dbDatabase.mdb")
     Private ReadOnly Form As New frmMain()
 
     Public Sub New()
@@ -17,8 +18,8 @@ Public Class FrmMainTests
     ' Points the form at a copy of the empty database holding these rows (name, assigned, due),
     ' named with a backslash as the program names its own, and shows it.
     Private Sub Open(ParamArray rows As Object()())
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dbDatabase.mdb"), Path.Combine(Folder, "dbDatabase.mdb"))
-        Using Db As New SqliteConnection("Data Source=" & Path.Combine(Folder, "dbDatabase.mdb"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dbDatabase.mdb"), Database)
+        Using Db As New SqliteConnection("Data Source=" & Database)
             Db.Open()
             For Each Row In rows
                 Dim Insert As New SqliteCommand("INSERT INTO tblDatabase VALUES (@Name, @Assigned, @Due)", Db)
@@ -39,7 +40,7 @@ Public Class FrmMainTests
 
     Private Function Rows() As List(Of String)
         Dim Found As New List(Of String)
-        Using Db As New SqliteConnection("Data Source=" & Path.Combine(Folder, "dbDatabase.mdb"))
+        Using Db As New SqliteConnection("Data Source=" & Database)
             Db.Open()
             Dim Reader = New SqliteCommand("SELECT * FROM tblDatabase", Db).ExecuteReader()
             While Reader.Read()
@@ -102,7 +103,7 @@ Public Class FrmMainTests
         Dim Message As String = ClickSave()
         Assert.NotEqual("Data Saved..", Message)
         Assert.Contains("database file", Message)
-        Assert.False(File.Exists(Path.Combine(Folder, "dbDatabase.mdb")))
+        Assert.False(File.Exists(Database))
         Assert.Empty(Form.lstName.Items)
     End Sub
 
