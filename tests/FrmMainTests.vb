@@ -126,12 +126,14 @@ Public Class FrmMainTests
              {"Essay", Start.AddDays(-3), Start.AddSeconds(93784)},
              {"Later", Start.AddDays(1), Start.AddDays(2)})
         Form.txtName.Text = "being typed"
+        ' The seconds shown may be short of the row's by as many whole seconds as have passed since Start.
+        Dim Shown = Function(Text As String, Last As Integer) Enumerable.Range(0, CInt(Math.Ceiling((Now - Start).TotalSeconds)) + 1).Select(Function(Passed) Text & (Last - Passed) & " Seconds")
         Form.lstName.SelectedIndex = 1
-        Assert.Contains(Form.txtTime.Text, {"1 Days 2 Hours 3 Minutes 4 Seconds", "1 Days 2 Hours 3 Minutes 3 Seconds"})
+        Assert.Contains(Form.txtTime.Text, Shown("1 Days 2 Hours 3 Minutes ", 4))
         Assert.Equal("being typed", Form.txtName.Text)
         Assert.Equal(73, Form.prgProgress.Value)  ' 3 days of 3 days and 93784 seconds
         Form.lstName.SelectedIndex = 0
-        Assert.Contains(Form.txtTime.Text, {"0 Days 0 Hours 0 Minutes -10 Seconds", "0 Days 0 Hours 0 Minutes -11 Seconds"})
+        Assert.Contains(Form.txtTime.Text, Shown("0 Days 0 Hours 0 Minutes ", -10))
         Assert.Equal(100, Form.prgProgress.Value)
         Form.lstName.SelectedIndex = 2
         Assert.Equal(0, Form.prgProgress.Value)
