@@ -80,9 +80,9 @@ Partial Public Class frmMain
             ' and the list is rebuilt, not appended.
             lstName.Items.Clear()
 
-            Dim strSQL As Object = "SELECT * FROM " & TableStr
+            Dim strSQL As String = "SELECT * FROM " & TableStr
 
-            Dim MyComm As New System.Data.OleDb.OleDbDataAdapter(CType(strSQL, String), MyConnection)
+            Dim MyComm As New System.Data.OleDb.OleDbDataAdapter(strSQL, MyConnection)
 
             Dim MyData As New DataSet
             MyComm.Fill(MyData, TableStr)
@@ -104,8 +104,8 @@ Partial Public Class frmMain
 
     Public Sub SaveDB(ByVal TableStr As String, ByVal _Name As String, ByVal _From As Date, ByVal _Until As Date)
         Try
-            Dim strSQL As Object = "SELECT * FROM " & TableStr
-            Dim ObjData As New OleDbDataAdapter(CType(strSQL, String), MyConnection) ' pulls the table; the query to recieve the records.
+            Dim strSQL As String = "SELECT * FROM " & TableStr
+            Dim ObjData As New OleDbDataAdapter(strSQL, MyConnection) ' pulls the table; the query to recieve the records.
             ' The builder attaches to the adapter and supplies the INSERT that Update runs for
             ' the new row.
             Dim MySave As New OleDbCommandBuilder(ObjData) ' makes manipulation easier than using Update queries and code.
