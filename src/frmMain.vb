@@ -133,7 +133,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load ' Populate and load up the database items.
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load ' Populate and load up the database items.
         PopulateLBox(lstName, "tblDatabase")
     End Sub ' load our database
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
